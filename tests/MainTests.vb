@@ -1,0 +1,124 @@
+' Drives a shown Main form as a user would. MsgBox is modal: a box that comes up is closed from a
+' Windows Forms Timer (under Mono it is a form in Application.OpenForms) and counted.
+Public Class MainTests
+    Implements IDisposable
+
+    Private ReadOnly Settings As Global.Teletekst.My.MySettings = Global.Teletekst.My.Settings
+    Private form As Main
+
+    Public Sub New()
+        Settings.Page = 101
+        Settings.Sec = 120
+        form = New Main
+        form.Show()
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        form.Dispose()
+    End Sub
+
+    ' Runs act, closing each box it shows; stops Timer1 at the first box so that it shows no more.
+    Private Function BoxesShown(act As Action) As Integer
+        Dim boxes = 0
+        Using closer As New Timer With {.Interval = 100}
+            AddHandler closer.Tick, Sub()
+                                        For Each box In Application.OpenForms.Cast(Of Form).Where(Function(f) Not TypeOf f Is Main).ToList()
+                                            form.Timer1.Stop()
+                                            boxes += 1
+                                            box.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            act()
+        End Using
+        Return boxes
+    End Function
+
+    Private Sub PumpFor(milliseconds As Integer)
+        Dim until = Now.AddMilliseconds(milliseconds)
+        Do While Now < until
+            Application.DoEvents()
+        Loop
+    End Sub
+
+    <Fact>
+    Public Sub StartFillsTheBoxesFromTheSettingsAndRunsTheTimer()
+        form.Dispose()
+        Settings.Page = 345
+        Settings.Sec = 67
+        form = New Main
+        form.Show()
+        Assert.Equal("345", form.TextBox1.Text)
+        Assert.Equal("67", form.TextBox2.Text)
+        Assert.True(form.Timer1.Enabled)
+        Assert.Equal(60000, form.Timer1.Interval)
+    End Sub
+
+    <Fact>
+    Public Sub ChangeSetsTheTimerAndBothSettings()
+        form.TextBox1.Text = "345"
+        form.TextBox2.Text = "67"
+        Assert.Equal(0, BoxesShown(AddressOf form.Button1.PerformClick))
+        Assert.Equal(67000, form.Timer1.Interval)
+        Assert.Equal(345, Settings.Page)
+        Assert.Equal(67, Settings.Sec)
+    End Sub
+
+    <Fact>
+    Public Sub ChangeWithABadPageOrTimeShowsABoxAndSetsNothing()
+        For Each entry In {({"", "67"}), ({"345", "x"})}
+            form.TextBox1.Text = entry(0)
+            form.TextBox2.Text = entry(1)
+            Assert.Equal(1, BoxesShown(AddressOf form.Button1.PerformClick))
+            Assert.Equal(60000, form.Timer1.Interval)
+            Assert.Equal(101, Settings.Page)
+            Assert.Equal(120, Settings.Sec)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub TimerTickShowsABoxOnlyForABadPage()
+        form.Timer1.Interval = 50
+        Assert.Equal(0, BoxesShown(Sub() PumpFor(300)))
+        form.TextBox1.Text = ""
+        Assert.Equal(1, BoxesShown(Sub() PumpFor(300)))
+    End Sub
+
+    <Fact>
+    Public Sub WindowOnTopFollowsTheBox()
+        form.CheckBox1.Checked = True
+        Assert.True(form.TopMost)
+        form.CheckBox1.Checked = False
+        Assert.False(form.TopMost)
+    End Sub
+
+    <Fact>
+    Public Sub HelpShowsABox()
+        Assert.Equal(1, BoxesShown(AddressOf form.Button2.PerformClick))
+    End Sub
+
+    <Fact>
+    Public Sub SettingsChangedInARunAreSavedAtCloseAndFillTheNextStart()
+        Settings.Page = 1
+        Settings.Sec = 1
+        Settings.Save()
+        Using driver As New Timer With {.Interval = 100}
+            AddHandler driver.Tick, Sub()
+                                        driver.Stop()
+                                        Dim shown = Global.Teletekst.My.Forms.Main
+                                        shown.TextBox1.Text = "345"
+                                        shown.TextBox2.Text = "67"
+                                        shown.Button1.PerformClick()
+                                        shown.Close()
+                                    End Sub
+            driver.Start()
+            Global.Teletekst.My.MyApplication.Main({})
+        End Using
+        Settings.Reload()
+        form.Dispose()
+        form = New Main
+        form.Show()
+        Assert.Equal("345", form.TextBox1.Text)
+        Assert.Equal("67", form.TextBox2.Text)
+    End Sub
+End Class
