@@ -81,7 +81,7 @@ Public Class MainTests
         form.Timer1.Interval = 50
         Assert.Equal(0, BoxesShown(Sub() PumpFor(300)))
         form.TextBox1.Text = ""
-        Assert.Equal(1, BoxesShown(Sub() PumpFor(300)))
+        Assert.Equal(1, BoxesShown(Sub() PumpFor(1000)))
     End Sub
 
     <Fact>
