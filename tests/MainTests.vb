@@ -9,6 +9,12 @@ Public Class MainTests
     Public Sub New()
         Settings.Page = 101
         Settings.Sec = 120
+        ShowNewMain()
+    End Sub
+
+    ' Starts the window anew, as the next run of the program would.
+    Private Sub ShowNewMain()
+        form?.Dispose()
         form = New Main
         form.Show()
     End Sub
@@ -43,11 +49,9 @@ Public Class MainTests
 
     <Fact>
     Public Sub StartFillsTheBoxesFromTheSettingsAndRunsTheTimer()
-        form.Dispose()
         Settings.Page = 345
         Settings.Sec = 67
-        form = New Main
-        form.Show()
+        ShowNewMain()
         Assert.Equal("345", form.TextBox1.Text)
         Assert.Equal("67", form.TextBox2.Text)
         Assert.True(form.Timer1.Enabled)
@@ -115,9 +119,7 @@ Public Class MainTests
             Global.Teletekst.My.MyApplication.Main({})
         End Using
         Settings.Reload()
-        form.Dispose()
-        form = New Main
-        form.Show()
+        ShowNewMain()
         Assert.Equal("345", form.TextBox1.Text)
         Assert.Equal("67", form.TextBox2.Text)
     End Sub
