@@ -19,13 +19,13 @@ Public Class Main
         ' The new page is already showing; a bad time returns here, so neither setting gets saved.
         Try
             sec = CInt(TextBox2.Text)
+            ' Seconds to milliseconds, e.g. 120 gives 120000; under 1 or over 2147483 seconds is a bad time too.
+            Timer1.Interval = sec * 1000
         Catch
             MsgBox("time not valid")
             Return
         End Try
 
-        ' Seconds to milliseconds, e.g. 120 gives 120000.
-        Timer1.Interval = sec * 1000
         Timer1.Enabled = True
 
         'instellingen opslaan

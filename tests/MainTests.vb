@@ -70,7 +70,7 @@ Public Class MainTests
 
     <Fact>
     Public Sub ChangeWithABadPageOrTimeShowsABoxAndSetsNothing()
-        For Each entry In {({"", "67"}), ({"345", "x"})}
+        For Each entry In {({"", "67"}), ({"345", "x"}), ({"345", "0"}), ({"345", "3000000"})}
             form.TextBox1.Text = entry(0)
             form.TextBox2.Text = entry(1)
             Assert.Equal(1, BoxesShown(AddressOf form.Button1.PerformClick))
