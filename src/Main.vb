@@ -56,6 +56,7 @@ Public Class Main
         Timer1.Enabled = True
         TextBox2.Text = My.Settings.Sec
         TextBox1.Text = My.Settings.Page
+        WebBrowser1.Navigate("http://teletekst-data.nos.nl/webplus?p=" & My.Settings.Page)
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox1.CheckedChanged

@@ -5,6 +5,7 @@ Public Class MainTests
 
     Private ReadOnly Settings As Global.Teletekst.My.MySettings = Global.Teletekst.My.Settings
     Private form As Main
+    Private ReadOnly addresses As New List(Of String)
 
     Public Sub New()
         Settings.Page = 101
@@ -16,8 +17,32 @@ Public Class MainTests
     Private Sub ShowNewMain()
         form?.Dispose()
         form = New Main
+        Dim host = GetType(WebBrowserBase).GetField("webHost", BindingFlags.NonPublic Or BindingFlags.Instance)
+        host.SetValue(form.WebBrowser1, New AddressRecorder(host.FieldType, host.GetValue(form.WebBrowser1), addresses).GetTransparentProxy())
         form.Show()
     End Sub
+
+    ' Under Mono the WebBrowser has no engine and keeps no address: this passes each call of
+    ' WebBrowser1 on to Mono's engine and notes the addresses that it is sent to.
+    Private Class AddressRecorder
+        Inherits RealProxy
+        Private ReadOnly engine As Object
+        Private ReadOnly addresses As List(Of String)
+
+        Public Sub New(type As Type, engine As Object, addresses As List(Of String))
+            MyBase.New(type)
+            Me.engine = engine
+            Me.addresses = addresses
+        End Sub
+
+        Public Overrides Function Invoke(message As IMessage) As IMessage
+            Dim called = DirectCast(message, IMethodCallMessage)
+            If called.MethodName = "Go" Then addresses.Add(called.Args(0).ToString())
+            Dim result = called.MethodBase.Invoke(engine, called.Args)
+            If called.MethodName = "get_Navigation" Then result = New AddressRecorder(result.GetType().GetInterface("INavigation"), result, addresses).GetTransparentProxy()
+            Return New ReturnMessage(result, Nothing, 0, called.LogicalCallContext, called)
+        End Function
+    End Class
 
     Public Sub Dispose() Implements IDisposable.Dispose
         form.Dispose()
@@ -54,6 +79,7 @@ Public Class MainTests
         ShowNewMain()
         Assert.Equal("345", form.TextBox1.Text)
         Assert.Equal("67", form.TextBox2.Text)
+        Assert.Equal("http://teletekst-data.nos.nl/webplus?p=345", addresses.Last())
         Assert.True(form.Timer1.Enabled)
         Assert.Equal(60000, form.Timer1.Interval)
     End Sub
