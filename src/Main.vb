@@ -29,9 +29,9 @@ Public Class Main
         Timer1.Enabled = True
 
         'instellingen opslaan
-        My.Settings.Sec = CInt(TextBox2.Text)
+        My.Settings.Sec = sec
         ' Written to disk at shutdown because SaveMySettingsOnExit is on.
-        My.Settings.Page = CInt(TextBox1.Text)
+        My.Settings.Page = page
 
     End Sub
 
