@@ -50,7 +50,7 @@ Public Class Main
         WebBrowser1.Refresh()
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Main_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' The timer runs at the designer's 60000 ms until Change is pressed; the saved Sec only
         ' fills the box.
         Timer1.Enabled = True
